@@ -103,6 +103,7 @@ Partial Public Class Form1
             If zve.Text = "" Then zve.Value = 0
             If zveB.Text = "" Then zveB.Value = 0
             If Progeinkommen.Text = "" Then Progeinkommen.Value = 0
+            If Progeinkommenb.Text = "" Then Progeinkommenb.Value = 0
             ' This limit matches the top band of combo7, so every accepted amount has a step size.
             If Abfindung.Value > 10000000 Then
                 TTs.BackColor = Color.FromArgb(255, 160, 122)
