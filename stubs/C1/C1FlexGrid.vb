@@ -180,6 +180,10 @@ Namespace C1.Win.C1FlexGrid
             AddHandler Laufleiste.ValueChanged, Sub() Invalidate()
             AddHandler PrintParameters.PrintDocument.BeginPrint, Sub() Druckzeile = 0
             AddHandler PrintParameters.PrintDocument.PrintPage, AddressOf Seite_drucken
+            ' Mono's preview dialog leaves its print button (the first on its toolbar) without action.
+            For Each Leiste As ToolBar In PrintParameters.PrintPreviewDialog.Controls.OfType(Of ToolBar)()
+                AddHandler Leiste.ButtonClick, Sub(s, e) If Leiste.Buttons.IndexOf(e.Button) = 0 Then Drucken()
+            Next
         End Sub
 
         ''' <summary>The first two numbers give Cols.Count and Cols.Fixed ("4,1,..." gives four columns).</summary>
@@ -328,6 +332,7 @@ Namespace C1.Win.C1FlexGrid
         End Sub
 
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+            Bildlauf_anpassen()
             Dim y As Integer = 0
             For r As Integer = 0 To Math.Min(Rows.Fixed, Rows.Count) - 1
                 y += Zeile_zeichnen(e.Graphics, r, 0, y, Font)
@@ -400,40 +405,59 @@ Namespace C1.Win.C1FlexGrid
                 PrintParameters.PrintPreviewDialog.Document = PrintParameters.PrintDocument
                 PrintParameters.PrintPreviewDialog.ShowDialog()
             Else
-                PrintParameters.PrintDocument.Print()
+                Drucken()
             End If
         End Sub
 
+        ''' <summary>Prints to the printer; the preview has left its own controller on the document.</summary>
+        Private Sub Drucken()
+            PrintParameters.PrintDocument.PrintController = New StandardPrintController
+            PrintParameters.PrintDocument.Print()
+        End Sub
+
+        ''' <summary>
+        ''' Draws the page into a picture in hundredths of an inch and prints the picture: Mono's
+        ''' printer graphics place text apart from lines and drop text drawn into a rectangle.
+        ''' </summary>
         Private Sub Seite_drucken(ByVal sender As Object, ByVal e As PrintPageEventArgs)
-            Dim Rand As Rectangle = e.MarginBounds
+            Using Bild As New Bitmap(e.PageBounds.Width * 2, e.PageBounds.Height * 2)
+                Bild.SetResolution(100, 100)
+                Using g As Graphics = Graphics.FromImage(Bild)
+                    g.ScaleTransform(2, 2)
+                    g.Clear(Color.White)
+                    e.HasMorePages = Seite_zeichnen(g, e.MarginBounds)
+                End Using
+                e.Graphics.DrawImage(Bild, New Rectangle(0, 0, e.PageBounds.Width, e.PageBounds.Height))
+            End Using
+        End Sub
+
+        ''' <summary>Draws the next page within rand; True while rows are left for another page.</summary>
+        Private Function Seite_zeichnen(ByVal g As Graphics, ByVal Rand As Rectangle) As Boolean
             Dim Kopfschrift As Font = If(PrintParameters.HeaderFont, Font)
             Dim y As Single = Rand.Top
             For Each Zeile As String In Split(Druckkopf & "", vbLf)
-                e.Graphics.DrawString(Zeile, Kopfschrift, Brushes.Black, Rand.Left, y)
-                y += Kopfschrift.GetHeight(e.Graphics)
+                g.DrawString(Zeile, Kopfschrift, Brushes.Black, Rand.Left, y)
+                y += Kopfschrift.GetHeight(g)
             Next
-            y += Font.GetHeight(e.Graphics)
+            y += Font.GetHeight(g)
             Dim Fusszeilen() As String = Split(Druckfuss & "", vbLf)
-            Dim Unten As Single = Rand.Bottom - Fusszeilen.Length * Font.GetHeight(e.Graphics)
+            Dim Unten As Single = Rand.Bottom - Fusszeilen.Length * Font.GetHeight(g)
             Dim Fussy As Single = Unten
             For Each Zeile As String In Fusszeilen
-                e.Graphics.DrawString(Zeile, Font, Brushes.Black, Rand.Left, Fussy)
-                Fussy += Font.GetHeight(e.Graphics)
+                g.DrawString(Zeile, Font, Brushes.Black, Rand.Left, Fussy)
+                Fussy += Font.GetHeight(g)
             Next
             Dim Erste As Boolean = True
             While Druckzeile < Rows.Count
                 Dim h As Integer = Zeilenhoehe(Druckzeile)
-                If Not Erste AndAlso y + h > Unten Then
-                    e.HasMorePages = True
-                    Return
-                End If
-                y += Zeile_zeichnen(e.Graphics, Druckzeile, Rand.Left, y, Font)
+                If Not Erste AndAlso y + h > Unten Then Return True
+                y += Zeile_zeichnen(g, Druckzeile, Rand.Left, y, Font)
                 If h > 0 Then Erste = False
                 Druckzeile += 1
             End While
-            e.HasMorePages = False
             Druckzeile = 0
-        End Sub
+            Return False
+        End Function
 #End Region
 
 #Region "Dateien"
