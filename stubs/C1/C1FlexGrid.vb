@@ -160,6 +160,7 @@ Namespace C1.Win.C1FlexGrid
         Private Stile(,) As CellStyle = New CellStyle(-1, -1) {}
         Private ReadOnly Laufleiste As New VScrollBar With {.Dock = DockStyle.Right, .Visible = False}
         Private Druckzeile As Integer
+        Private Bildlauf As Boolean
         Private Druckkopf, Druckfuss As String
 
         Public ReadOnly Property Rows As RowColCollection(Of Row)
@@ -231,7 +232,6 @@ Namespace C1.Win.C1FlexGrid
             Werte = NeueWerte
             Stile = NeueStile
             If _Row >= Rows.Count Then _Row = Rows.Count - 1
-            Bildlauf_anpassen()
             Invalidate()
         End Sub
 
@@ -258,7 +258,8 @@ Namespace C1.Win.C1FlexGrid
             End Get
             Set(ByVal wert As Integer)
                 _Row = wert
-                If Laufleiste.Visible AndAlso wert >= Rows.Fixed Then
+                Bildlauf_anpassen()
+                If Bildlauf AndAlso wert >= Rows.Fixed Then
                     If wert < Laufleiste.Value Then Laufleiste.Value = wert
                     While Laufleiste.Value < Laufleiste.Maximum AndAlso Y_von(wert) + Zeilenhoehe(wert) > ClientSize.Height
                         Laufleiste.Value += 1
@@ -292,7 +293,7 @@ Namespace C1.Win.C1FlexGrid
         End Function
 
         Private Function Erste_Zeile() As Integer
-            Return If(Laufleiste.Visible, Laufleiste.Value, Rows.Fixed)
+            Return If(Bildlauf, Laufleiste.Value, Rows.Fixed)
         End Function
 
         Private Function Y_von(ByVal r As Integer) As Integer
@@ -306,27 +307,27 @@ Namespace C1.Win.C1FlexGrid
             Return y
         End Function
 
+        ''' <summary>
+        ''' Shows the scroll bar while the rows are higher than the grid. Worked out where it is used
+        ''' (painting, the current row), since row heights change without the grid being told.
+        ''' </summary>
         Private Sub Bildlauf_anpassen()
             Dim Gesamt As Integer = 0
             For r As Integer = 0 To Rows.Count - 1
                 Gesamt += Zeilenhoehe(r)
             Next
-            Laufleiste.Visible = Gesamt > ClientSize.Height AndAlso Rows.Count > Rows.Fixed
-            If Laufleiste.Visible Then
+            Bildlauf = Gesamt > ClientSize.Height AndAlso Rows.Count > Rows.Fixed
+            Laufleiste.Visible = Bildlauf
+            If Bildlauf Then
                 Laufleiste.Minimum = Rows.Fixed
                 Laufleiste.Maximum = Rows.Count - 1
                 Laufleiste.LargeChange = Math.Max(1, ClientSize.Height \ Math.Max(1, Rows.DefaultSize) - Rows.Fixed)
             End If
         End Sub
 
-        Protected Overrides Sub OnResize(ByVal e As EventArgs)
-            MyBase.OnResize(e)
-            Bildlauf_anpassen()
-        End Sub
-
         Protected Overrides Sub OnMouseWheel(ByVal e As MouseEventArgs)
             MyBase.OnMouseWheel(e)
-            If Laufleiste.Visible Then
+            If Bildlauf Then
                 Laufleiste.Value = Math.Max(Laufleiste.Minimum, Math.Min(Laufleiste.Maximum - Laufleiste.LargeChange + 1, Laufleiste.Value - Math.Sign(e.Delta) * 3))
             End If
         End Sub
@@ -529,7 +530,6 @@ Namespace C1.Win.C1FlexGrid
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
             ResumeLayout()
-            Bildlauf_anpassen()
         End Sub
     End Class
 
