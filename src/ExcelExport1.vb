@@ -31,6 +31,12 @@ Module ExcelExport1
         Blatt.PrintSettings.Header = Kopfzeile
         Blatt.PrintSettings.Footer = Fußzeile
         Buch.Save(Speicherort)
-        If anzeigen Then System.Diagnostics.Process.Start(Speicherort)
+        If Not anzeigen Then Return
+        ' Monos Process.Start übergibt ein Dokument nicht der Dateizuordnung ("Access denied"): unter Unix öffnet xdg-open es.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            System.Diagnostics.Process.Start("xdg-open", """" & Speicherort & """")
+        Else
+            System.Diagnostics.Process.Start(Speicherort)
+        End If
     End Sub
 End Module

@@ -4,7 +4,7 @@ Imports System.Reflection
 
 ''' <summary>
 ''' Answers the modal dialogs that a step opens, in the given order, from a timer started before the
-''' step. A dialog that no answer is left for is closed and recorded in Unerwartet.
+''' step. A dialog that no answer is left for is closed, recorded in Unerwartet and fails the test on Dispose.
 ''' </summary>
 Public Class Dialoge
     Implements IDisposable
@@ -93,6 +93,7 @@ Public Class Dialoge
     Public Sub Dispose() Implements IDisposable.Dispose
         Uhr.Stop()
         Uhr.Dispose()
+        If Unerwartet.Count > 0 Then Throw New Xunit.Sdk.XunitException("Unerwarteter Dialog: " & String.Join(" | ", Unerwartet))
     End Sub
 End Class
 
