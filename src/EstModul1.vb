@@ -41,7 +41,7 @@ Module EstModul1
 				' Veranlagungsart further down. Any value other than 1 takes this path.
 				FESTARG = (Val(Str(Einkommen)) + Val(Str(Progeinkommen))) / 2
 				EINKO = Val(Str(Einkommen)) / 2
-				EINKOP = Val(Str(Progeinkommen) / 2)
+				EINKOP = Val(Str(Progeinkommen)) / 2
 			End If
 
 			If Veranlagungsjahr = 2001 Then
@@ -236,7 +236,7 @@ Module EstModul1
 
 			'	Dreiviertel-GewErmäß vom gesamten Einkommen abziehen ab 2008 entfallen
 
-			If Veranlagungsjahr = 2007 And EINKOP <> 0 And FESTARG * Veranlagungsart > 250000 And KESTARG > 0 Then
+			If Veranlagungsjahr = 2007 And EINKOP <> 0 And FESTARG > 250000 And KESTARG > 0 Then
 				DIVIDEND = 0.42 * FESTARG - 7914
 				Vorsteuer = DIVIDEND / FESTARG
 				Umsatzsteuer = Vorsteuer * KESTARG / Veranlagungsart
@@ -321,10 +321,11 @@ Module EstModul1
 						End If
 						Versicherungsteuer = 0.2 * (Einkommsteuer - 972)
 					Else
-						If Einkommsteuer < 939 Then
+						' 2001 is computed in DM, so its limit is in DM too.
+						If Einkommsteuer < 1836 Then
 							Solizuschlag = 0
 						End If
-						Versicherungsteuer = 0.2 * (Einkommsteuer - 939)
+						Versicherungsteuer = 0.2 * (Einkommsteuer - 1836)
 					End If
 				Case Else
 					If Veranlagungsjahr >= 2002 Then
@@ -333,10 +334,10 @@ Module EstModul1
 						End If
 						Versicherungsteuer = 0.2 * (Einkommsteuer - 1944)
 					Else
-						If Einkommsteuer < 1877 Then
+						If Einkommsteuer < 3672 Then
 							Solizuschlag = 0
 						End If
-						Versicherungsteuer = 0.2 * (Einkommsteuer - 1877)
+						Versicherungsteuer = 0.2 * (Einkommsteuer - 3672)
 					End If
 			End Select
 
@@ -381,7 +382,7 @@ Module EstModul1
 			Else
 				FESTARG = (Val(Str(Einkommen)) + Val(Str(Progeinkommen))) / 2
 				EINKO = Val(Str(Einkommen)) / 2
-				EINKOP = Val(Str(Progeinkommen) / 2)
+				EINKOP = Val(Str(Progeinkommen)) / 2
 			End If
 
 			' Years other than 2001 round down to a multiple of 54 without adding the midpoint.

@@ -186,15 +186,15 @@ Partial Public Class Form1
          ToolStrip1.Focus()
          If datenänderung Then
             Dim msgb As Object
-            ' The question has no Cancel, so the caller carries on whatever the answer.
+            ' The question has no Cancel; the caller carries on unless saving was aborted.
             msgb = MsgBox("Nicht gespeicherte Daten gehen beim Beenden oder Wechsel innerhalb des Programms verloren." & vbCr & "Wir empfehlen Ihnen Ihre Eingaben zu speichern." & vbCr & vbCr & "Möchten Sie nun speichern ?", MsgBoxStyle.YesNo, "Speichern")
 
             If msgb = vbNo Then
                datenänderung = False
             ElseIf msgb = vbYes Then
                speichern()
-               ' Cleared even if saving was aborted inside speichern.
-               datenänderung = False
+               ' Stays set when saving was aborted inside speichern, so the input is kept.
+               datenänderung = abbruch
             End If
          End If
 
@@ -244,8 +244,8 @@ Partial Public Class Form1
 
    Private Sub NeuToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NeuToolStripMenuItem.Click
       Änderungscheck()
-      ' Runs after the check in every case, so an answer of No discards the current input.
-      neu()
+      ' An answer of No discards the current input; an aborted save keeps it.
+      If Not datenänderung Then neu()
    End Sub
 
 #End Region

@@ -13,7 +13,7 @@ Partial Public Class Form1
                 ' Mid is 1-based, so start Len-3 with length 4 yields the last four characters,
                 ' e.g. "a.AFR" (length 5) starts at 2 and gives ".AFR".
                 C = Mid(C, Len(C) - 3, 4)
-                If C <> ".AFR" Then
+                If UCase(C) <> ".AFR" Then
                     TTs.Text = "Kein zulässiger Dateityp. Nur Dateien mit der Endung .AFR sind zulässig."
                     TTs.BackColor = Color.FromArgb(255, 160, 122)
                     Exit Sub
@@ -99,13 +99,14 @@ Partial Public Class Form1
                 ' and Value.
                 EG.SaveGrid(SaveFileDialog1.FileName, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed)
                 Dateiname = SaveFileDialog1.FileName
-                ' abbruch tells the caller whether the save was cancelled.
+                ' abbruch tells the caller whether the save was cancelled or failed.
                 abbruch = False
             Else
                 abbruch = True
             End If
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
+            abbruch = True
         End Try
 
     End Sub
@@ -123,6 +124,7 @@ Partial Public Class Form1
                 ' With a known name the file is overwritten without any dialog.
                 SaveFileDialog1.FileName = Dateiname
                 EG.SaveGrid(SaveFileDialog1.FileName, C1.Win.C1FlexGrid.FileFormatEnum.TextComma, C1.Win.C1FlexGrid.FileFlags.AsDisplayed)
+                abbruch = False
             Else
                 'ansonsten soll ein unter gespeichert-Dialog aufgerufen werden
                 SaveFileDialog1.FileName = ""
@@ -131,6 +133,7 @@ Partial Public Class Form1
             End If
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
+            abbruch = True
         End Try
 
     End Sub
@@ -209,7 +212,7 @@ Partial Public Class Form1
     Private Sub ToolStripButtonNeu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonNeu.Click
         Änderungscheck()
         ' Änderungscheck runs first, while Dateiname and the entries are still in place.
-        neu()
+        If Not datenänderung Then neu()
     End Sub
 
 End Class

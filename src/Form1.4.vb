@@ -74,7 +74,7 @@ Partial Public Class Form1
             Dim ESt_o_Abfindung As Double
             ESt_o_Abfindung = Einkommsteuer
 
-            Rechen_Kern_SoliKist(combo5.Text, combo6.Text)
+            Rechen_Kern_SoliKist(combo5.Text, combo6.Text, zve.Value)
             ZuflussA_bisher = zve.Value - (Einkommsteuer + Solizuschlag + Kist)
             SteuerA_vor_Abfindung = Einkommsteuer + Solizuschlag + Kist
             If (Fünftelregelung And Abfindung.Value > 0) Then
@@ -126,14 +126,14 @@ Partial Public Class Form1
                 Solizuschlag = Einkommsteuer * 0.055
                 runden(Solizuschlag, 2)
                 fg(3, 15) = "1/5-Regelung"
-                Rechen_Kern_SoliKist(combo5.Text, combo6.Text)
+                Rechen_Kern_SoliKist(combo5.Text, combo6.Text, zve.Value)
 
             Else
                 Rechen_Kern(zve.Value + 1 * Abfindung.Value, Progeinkommen.Value, Combo2.SelectedIndex + 1, Val(Abfindungsjahr.Text))
                 Solizuschlag = Einkommsteuer * 0.055
                 runden(Solizuschlag, 2)
-                fg(3, 15) = "1/5-Regelung"
-                Rechen_Kern_SoliKist(combo5.Text, combo6.Text)
+                fg(3, 15) = ""
+                Rechen_Kern_SoliKist(combo5.Text, combo6.Text, zve.Value)
             End If
 
 
@@ -154,7 +154,7 @@ Partial Public Class Form1
             Kist_La = Kist
 
             Rechen_Kern(zveB.Value, Progeinkommenb.Value, combo2b.SelectedIndex + 1, Val(AbfindungsjahrB.Text))
-            Rechen_Kern_SoliKist(combo5b.Text, combo6b.Text)
+            Rechen_Kern_SoliKist(combo5b.Text, combo6b.Text, zveB.Value)
 
             fg(3, 2) = 0
             fg(3, 4) = Steuersumme
@@ -209,7 +209,7 @@ Partial Public Class Form1
                     Abfindung1 = 0
                     Rechen_Kern(zve.Value, Progeinkommen.Value, Combo2.SelectedIndex + 1, Val(combo1.Text))
 
-                    Rechen_Kern_SoliKist(combo5.Text, combo6.Text)
+                    Rechen_Kern_SoliKist(combo5.Text, combo6.Text, zve.Value)
                     ZuflussA_bisher = zve.Value - (Einkommsteuer + Solizuschlag + Kist)
                     SteuersummeA = Steuersumme
                     SteuerA_vor_Abfindung = Einkommsteuer + Solizuschlag + Kist
@@ -220,7 +220,7 @@ Partial Public Class Form1
                     ' The second-year tax without the payment is the baseline for the one-fifth
                     ' rule below.
                     ESt_o_Abfindung = Einkommsteuer
-                    Rechen_Kern_SoliKist(combo5b.Text, combo6b.Text)
+                    Rechen_Kern_SoliKist(combo5b.Text, combo6b.Text, zveB.Value)
                     SteuerB_vor_Abfindung = Einkommsteuer + Solizuschlag + Kist
                     ZuflussB_bisher = zveB.Value - Steuersumme
 
@@ -258,15 +258,15 @@ Partial Public Class Form1
 
                         Solizuschlag = Einkommsteuer * 0.055
                         runden(Solizuschlag, 2)
-                        fg(3, 15) = "1/5-Regelung"
-                        Rechen_Kern_SoliKist(combo5b.Text, combo6b.Text)
+                        fg(i, 15) = "1/5-Regelung"
+                        Rechen_Kern_SoliKist(combo5b.Text, combo6b.Text, zveB.Value)
 
                     Else
                         Rechen_Kern(zveB.Value + 1 * Abfindung.Value, Progeinkommenb.Value, combo2b.SelectedIndex + 1, Val(AbfindungsjahrB.Text))
                         Solizuschlag = Einkommsteuer * 0.055
                         runden(Solizuschlag, 2)
-                        fg(3, 15) = "1/5-Regelung"
-                        Rechen_Kern_SoliKist(combo5b.Text, combo6b.Text)
+                        fg(i, 15) = ""
+                        Rechen_Kern_SoliKist(combo5b.Text, combo6b.Text, zveB.Value)
                     End If
 
 

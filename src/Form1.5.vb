@@ -40,7 +40,7 @@ Partial Public Class Form1
             Rechen_Kern(zve.Value + Abfindung1, Progeinkommen.Value, Combo2.SelectedIndex + 1, Val(Abfindungsjahr.Text))
             ' This must follow Rechen_Kern, because it reads the Einkommsteuer that Rechen_Kern
             ' has just set.
-            Rechen_Kern_SoliKist(combo5.Text, combo6.Text)
+            Rechen_Kern_SoliKist(combo5.Text, combo6.Text, zve.Value)
             SteuersummeA = Steuersumme                ' zu Vergleichszwecke
             ESt_a = Einkommsteuer
             Sz_a = Solizuschlag
@@ -51,7 +51,7 @@ Partial Public Class Form1
             ' Solizuschlag, Kist and Steuersumme have to be copied out above before this call
             ' overwrites them.
             Rechen_Kern(zveB.Value + Abfindung2, Progeinkommenb.Value, combo2b.SelectedIndex + 1, Val(AbfindungsjahrB.Text))
-            Rechen_Kern_SoliKist(combo5b.Text, combo6b.Text)
+            Rechen_Kern_SoliKist(combo5b.Text, combo6b.Text, zveB.Value)
             SteuersummeB = Steuersumme                ' zu Vergleichszwecke
             Steuersumme_Gesamt = SteuersummeA + SteuersummeB
             ESt_b = Einkommsteuer
@@ -70,7 +70,7 @@ Partial Public Class Form1
         End If
 
     End Sub
-    Private Sub Rechen_Kern_SoliKist(ByVal Kistsatz As String, ByVal Kappsatz As String)
+    Private Sub Rechen_Kern_SoliKist(ByVal Kistsatz As String, ByVal Kappsatz As String, ByVal Kappeinkommen As Double)
         Try
 
             hi2 = Mid(Kistsatz, 1, 2)
@@ -80,11 +80,11 @@ Partial Public Class Form1
 
             ' "Kein" means no cap, so Kist stays at the plain rate.
             If Trim(Kappsatz) <> "Kein" Then
-                ' The first three characters of the cap text are read as a percentage of
-                ' zve.Value. For example, 3 % of 50,000 is 1,500, which lowers a Kist of 1,800 to
-                ' 1,500.
+                ' The first three characters of the cap text are read as a percentage of the
+                ' year's Kappeinkommen. For example, 3 % of 50,000 is 1,500, which lowers a Kist of
+                ' 1,800 to 1,500.
                 Kappkist = Mid(Kappsatz, 1, 3)
-                Kappkist = (zve.Value * Kappkist) / 100
+                Kappkist = (Kappeinkommen * Kappkist) / 100
                 If Kappkist < Kist Then Kist = Kappkist 'KappKist ist nur ein Max- Wert
             End If
 

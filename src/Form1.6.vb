@@ -131,10 +131,9 @@ Partial Public Class Form1
             ' The file is looked up next to the executable, not in the current working directory.
             strPara = strPara + "\Impressum.chm"
 
-            ' Any failure to open the file is dropped without a message. The terms-of-use entry
-            ' below reports the error instead.
             System.Diagnostics.Process.Start(strPara)
-        Catch
+        Catch ex As Exception
+            MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
 

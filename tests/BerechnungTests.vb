@@ -40,6 +40,17 @@ Public Class BerechnungTests
     End Sub
 
     <Fact>
+    Public Sub Tarif_Grenzen_2001_in_DM_und_2007_bei_Splitting()
+        ' 2001 rechnet in DM: Steuer um 1.507 DM (Splitting 3.014 DM) liegt unter der Freigrenze von 1.836 / 3.672 DM.
+        Assert.Equal(0, Tarif(10650, 2001)(1))
+        Assert.Equal(0, Tarif(21300, 2001, 2)(1))
+        ' 2007, Splitting mit Progression: halbes Einkommen 155.000 liegt unter 250.000, gewerbliche Einkünfte ändern nichts.
+        Dim est, soli As Single
+        EstModul1.EstModul(Nothing, 1, 300000, 10000, 2, 2007, est, soli, 100000, 0, 0, 0, 0)
+        Assert.Equal(Tarif(300000, 2007, 2, 10000)(0), est)
+    End Sub
+
+    <Fact>
     Public Sub J2_Berechnen_mit_Fuenftelregel()
         Beispiel()
         Dim d = Berechnen()
@@ -89,9 +100,12 @@ Public Class BerechnungTests
         Beispiel()
         f.Combo8.SelectedIndex = 1
         f.combo6.SelectedIndex = 1   ' 0,5 % von 50.000 = 250
+        f.combo6b.SelectedIndex = 1  ' 0,5 % von 20.000 = 100
         Berechnen()
         Dim t = Tarif(50000 + 60000, 2015)
         Nahe(t(0) + t(1) + 250, CDbl(f.fg(3, 3)))
+        t = Tarif(20000 + 60000, 2016)
+        Nahe(t(0) + t(1) + 100, CDbl(f.fg(f.fg.Rows.Count - 1, 4)))
     End Sub
 
     <Fact>

@@ -96,6 +96,13 @@ Public Class DateiTests
         End Using
         Assert.StartsWith(",,5000", File.ReadAllLines(datei)(12))
         Assert.Equal("0", f.Abfindung.Text)
+        ' Ein abgebrochenes Speichern behält die Eingaben.
+        Ändern()
+        Using d As New Dialoge(Dialoge.Knopf("Yes"), Dialoge.Schließen)
+            f.ToolStripButtonNeu.PerformClick()
+            Assert.True(d.Alle_beantwortet)
+        End Using
+        Assert.Equal("5000", f.Abfindung.Text)
     End Sub
 
     <Fact>
@@ -112,12 +119,24 @@ Public Class DateiTests
             Assert.True(d.Alle_beantwortet)
         End Using
         Assert.True(f.Visible)
-        Dim datei = Path.Combine(Ordner, "q.AFR")
-        Using d As New Dialoge(Dialoge.Knopf("Yes"), Dialoge.Datei(datei))
+        ' Ein fehlgeschlagenes Speichern (Ordner der Datei fehlt) lässt das Fenster offen.
+        Dim weg = Path.Combine(Ordner, "weg")
+        Directory.CreateDirectory(weg)
+        Using d As New Dialoge(Dialoge.Datei(Path.Combine(weg, "w.AFR")))
+            f.SpeichernUnterToolStripMenuItem1.PerformClick()
+        End Using
+        Directory.Delete(weg, True)
+        Using d As New Dialoge(Dialoge.Knopf("Yes"), Dialoge.Knopf("OK"))
+            f.Close()
+            Assert.True(d.Alle_beantwortet)
+        End Using
+        Assert.True(f.Visible)
+        Directory.CreateDirectory(weg)
+        Using d As New Dialoge(Dialoge.Knopf("Yes"))
             f.BeendenToolStripMenuItem.PerformClick()
             Assert.True(d.Alle_beantwortet)
         End Using
-        Assert.True(File.Exists(datei))
+        Assert.True(File.Exists(Path.Combine(weg, "w.AFR")))
         Assert.False(f.Visible)
     End Sub
 End Class
