@@ -9,7 +9,7 @@ Module EstModul1
 		'----------------------------------------------------------------
 		Const ESTARG As Integer = 1
 		Dim FESTARG, EINKO, EINKOP, GESTARG, KESTARG, ALESTARG, GEWDABZ As Object
-		Dim DIVIDEND, Einh, V, Vorsteuer, Verbrauchsteuer, Umsatzsteuer, Versicherungsteuer, Stromsteuer, Grundsteuer As Object
+		Dim Tarifsteuer, Einh, V, Durchschnittssatz, SteuerÜbrigeEinkünfte, SteuerGewinneinkünfte, SolizuschlagHöchstbetrag, Entlastungsbetrag, Gewerbesteuerermäßigung As Object
 		Const Kennziff As Integer = 1
 		Dim SolizuschlagProzent As Object
 
@@ -237,13 +237,13 @@ Module EstModul1
 			'	Dreiviertel-GewErmäß vom gesamten Einkommen abziehen ab 2008 entfallen
 
 			If Veranlagungsjahr = 2007 And EINKOP <> 0 And FESTARG > 250000 And KESTARG > 0 Then
-				DIVIDEND = 0.42 * FESTARG - 7914
-				Vorsteuer = DIVIDEND / FESTARG
-				Umsatzsteuer = Vorsteuer * KESTARG / Veranlagungsart
-				DIVIDEND = 0.45 * FESTARG - 15414
-				Vorsteuer = DIVIDEND / FESTARG
-				Verbrauchsteuer = Vorsteuer * (EINKO - KESTARG / Veranlagungsart)
-				Einkommsteuer = Umsatzsteuer + Verbrauchsteuer
+				Tarifsteuer = 0.42 * FESTARG - 7914
+				Durchschnittssatz = Tarifsteuer / FESTARG
+				SteuerGewinneinkünfte = Durchschnittssatz * KESTARG / Veranlagungsart
+				Tarifsteuer = 0.45 * FESTARG - 15414
+				Durchschnittssatz = Tarifsteuer / FESTARG
+				SteuerÜbrigeEinkünfte = Durchschnittssatz * (EINKO - KESTARG / Veranlagungsart)
+				Einkommsteuer = SteuerGewinneinkünfte + SteuerÜbrigeEinkünfte
 			End If
 
 			' 2007 without progression income: 3 percent of EINKO above 250000 is deducted. It is
@@ -252,17 +252,17 @@ Module EstModul1
 			' 50000 gives 1500 * 0.8 = 1200.
 			If Veranlagungsjahr = 2007 And EINKOP = 0 And FESTARG > 250000 And KESTARG > 0 Then
 				If ALESTARG > 0 Then
-					Stromsteuer = ((KESTARG / Veranlagungsart) * ((EINKO - 250000) * 0.03)) / ((KESTARG + ALESTARG) / Veranlagungsart)
+					Entlastungsbetrag = ((KESTARG / Veranlagungsart) * ((EINKO - 250000) * 0.03)) / ((KESTARG + ALESTARG) / Veranlagungsart)
 				Else
 					' Without other income the weight is 1, so this leaves 3 percent of EINKO
 					' above 250000.
-					Stromsteuer = ((KESTARG / Veranlagungsart) * ((EINKO - 250000) * 0.03)) / (KESTARG / Veranlagungsart)
+					Entlastungsbetrag = ((KESTARG / Veranlagungsart) * ((EINKO - 250000) * 0.03)) / (KESTARG / Veranlagungsart)
 				End If
 				' Rounds a positive fraction up, so 1200.4 becomes 1201.
-				If Stromsteuer <> Fix(Stromsteuer) Then
-					Stromsteuer = Fix(Stromsteuer + 1)
+				If Entlastungsbetrag <> Fix(Entlastungsbetrag) Then
+					Entlastungsbetrag = Fix(Entlastungsbetrag + 1)
 				End If
-				Einkommsteuer = Einkommsteuer - Stromsteuer
+				Einkommsteuer = Einkommsteuer - Entlastungsbetrag
 			End If
 
 			' The per-person tax is truncated before it is multiplied. Joint filing must pass 2,
@@ -275,16 +275,16 @@ Module EstModul1
 			' The trade-tax credit is 1.8 times the Gewmeßbetrag for 2001 to 2007 and 3.8 times
 			' from 2008 on. Example: a Gewmeßbetrag of 1000 in 2010 gives 3800.
 			If Veranlagungsjahr >= 2001 And Veranlagungsjahr < 2008 Then 'Gew.-steuer-hebesatz 425% auf  bis 2008 GewEinko 1,8 (350 Prozent)
-				Grundsteuer = Val(Str(GESTARG)) * 1.8
+				Gewerbesteuerermäßigung = Val(Str(GESTARG)) * 1.8
 			Else
-				Grundsteuer = Val(Str(GESTARG)) * 3.8
+				Gewerbesteuerermäßigung = Val(Str(GESTARG)) * 3.8
 			End If
 			' The credit may not exceed the part of the income tax that falls on commercial
 			' income, Einkommsteuer * Gewko / Einkommen. The division is reached only when 0 <
 			' Gewko < Einkommen, so Einkommen is positive there. Example: tax 20000, Gewko 30000
 			' and Einkommen 60000 cap the credit at 10000.
 			If Einkommsteuer <= 0 Or Val(Str(Gewko)) <= 0 Then
-				Grundsteuer = 0
+				Gewerbesteuerermäßigung = 0
 			Else
 				If Val(Str(Gewko)) >= Val(Str(Einkommen)) Then
 					GEWDABZ = Einkommsteuer
@@ -292,19 +292,19 @@ Module EstModul1
 					GEWDABZ = Einkommsteuer * Val(Str(Gewko)) / Val(Str(Einkommen))
 				End If
 			End If
-			If Grundsteuer > GEWDABZ Then
-				Grundsteuer = GEWDABZ
+			If Gewerbesteuerermäßigung > GEWDABZ Then
+				Gewerbesteuerermäßigung = GEWDABZ
 			End If
 
 			' From 2008 the credit is also capped at the trade tax paid, so the 3800 above becomes
 			' 3000 when Gewerbesteuer is 3000.
 			If Veranlagungsjahr >= 2008 Then
-				If Grundsteuer > Val(Str(Gewerbesteuer)) Then
-					Grundsteuer = Val(Str(Gewerbesteuer))
+				If Gewerbesteuerermäßigung > Val(Str(Gewerbesteuer)) Then
+					Gewerbesteuerermäßigung = Val(Str(Gewerbesteuer))
 				End If 'gezahlte Gewerbesteuer (Vorauszahlungen oder/und Festsetzung) ab 2008
 			End If
 
-			Einkommsteuer = Einkommsteuer - Grundsteuer
+			Einkommsteuer = Einkommsteuer - Gewerbesteuerermäßigung
 
 			' Soli is 5.5 percent of the tax. It is zero below the exemption limit and never more
 			' than 20 percent of the tax above that limit. Example, single in 2010: a tax of 1000
@@ -319,34 +319,34 @@ Module EstModul1
 						If Einkommsteuer < 972 Then
 							Solizuschlag = 0
 						End If
-						Versicherungsteuer = 0.2 * (Einkommsteuer - 972)
+						SolizuschlagHöchstbetrag = 0.2 * (Einkommsteuer - 972)
 					Else
 						' 2001 is computed in DM, so its limit is in DM too.
 						If Einkommsteuer < 1836 Then
 							Solizuschlag = 0
 						End If
-						Versicherungsteuer = 0.2 * (Einkommsteuer - 1836)
+						SolizuschlagHöchstbetrag = 0.2 * (Einkommsteuer - 1836)
 					End If
 				Case Else
 					If Veranlagungsjahr >= 2002 Then
 						If Einkommsteuer < 1944 Then
 							Solizuschlag = 0
 						End If
-						Versicherungsteuer = 0.2 * (Einkommsteuer - 1944)
+						SolizuschlagHöchstbetrag = 0.2 * (Einkommsteuer - 1944)
 					Else
 						If Einkommsteuer < 3672 Then
 							Solizuschlag = 0
 						End If
-						Versicherungsteuer = 0.2 * (Einkommsteuer - 3672)
+						SolizuschlagHöchstbetrag = 0.2 * (Einkommsteuer - 3672)
 					End If
 			End Select
 
 			' Below the limit the 20 percent amount is negative. Without this clamp, the minimum
 			' taken in the next step would turn the zero surcharge negative.
-			If Versicherungsteuer < 0 Then Versicherungsteuer = 0
+			If SolizuschlagHöchstbetrag < 0 Then SolizuschlagHöchstbetrag = 0
 
-			If Solizuschlag > Versicherungsteuer Then
-				Solizuschlag = Versicherungsteuer
+			If Solizuschlag > SolizuschlagHöchstbetrag Then
+				Solizuschlag = SolizuschlagHöchstbetrag
 			End If
 
 			If Veranlagungsjahr = 2001 And Euro = 1 Then
@@ -365,7 +365,7 @@ Module EstModul1
 		'------------------------------------------------------------------------------------
 		Const ESTARG As Integer = 1
 		Dim FESTARG, EINKO, EINKOP, GEWDABZ, GEWDABZG, GEWBEGRENZT As Object
-		Dim Einh, V, Versicherungsteuer As Object
+		Dim Einh, V, SolizuschlagHöchstbetrag As Object
 		Const Kennziff As Integer = 1
 		Dim SolizuschlagProzent As Object
 
@@ -617,31 +617,31 @@ Module EstModul1
 						If Einkommsteuer < 1322 Then
 							Solizuschlag = 0
 						End If
-						Versicherungsteuer = 0.2 * (Einkommsteuer - 1322)
+						SolizuschlagHöchstbetrag = 0.2 * (Einkommsteuer - 1322)
 					Else
 						If Einkommsteuer < 1836 Then
 							Solizuschlag = 0
 						End If
-						Versicherungsteuer = 0.2 * (Einkommsteuer - 1836)
+						SolizuschlagHöchstbetrag = 0.2 * (Einkommsteuer - 1836)
 					End If
 				Case Else
 					If Veranlagungsjahr < 1998 Then
 						If Einkommsteuer < 2644 Then
 							Solizuschlag = 0
 						End If
-						Versicherungsteuer = 0.2 * (Einkommsteuer - 2644)
+						SolizuschlagHöchstbetrag = 0.2 * (Einkommsteuer - 2644)
 					Else
 						If Einkommsteuer < 3672 Then
 							Solizuschlag = 0
 						End If
-						Versicherungsteuer = 0.2 * (Einkommsteuer - 3672)
+						SolizuschlagHöchstbetrag = 0.2 * (Einkommsteuer - 3672)
 					End If
 			End Select
 
-			If Versicherungsteuer < 0 Then Versicherungsteuer = 0
+			If SolizuschlagHöchstbetrag < 0 Then SolizuschlagHöchstbetrag = 0
 
-			If Solizuschlag > Versicherungsteuer Then
-				Solizuschlag = Versicherungsteuer
+			If Solizuschlag > SolizuschlagHöchstbetrag Then
+				Solizuschlag = SolizuschlagHöchstbetrag
 			End If
 
 			If Euro = 1 Then EUROUmrechnung(0, Einkommen, Progeinkommen, Einkommsteuer, Solizuschlag, Gewko, 0, 0, 0, 0)
