@@ -154,7 +154,7 @@ Module EstModul1
 					Einkommsteuer = (912.17 * Einh + 1400) * Einh
 				ElseIf FESTARG > 13469 And FESTARG <= 52881 Then
 					Einh = (FESTARG - 13469) / 10000 '23,97%-42%
-					Einkommsteuer = (228.74 * Einh + 2397.0#) * Einh + 1038
+					Einkommsteuer = (228.74 * Einh + 2397) * Einh + 1038
 				ElseIf FESTARG > 52881 And FESTARG <= 250730 Then
 					Einkommsteuer = 0.42 * FESTARG - 8172
 				ElseIf FESTARG >= 250731 Then

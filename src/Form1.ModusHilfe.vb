@@ -5,8 +5,7 @@ Partial Public Class Form1
         Try
             ' The message always appears before the amount is checked, so the user is told even
             ' when the selected step is left unchanged.
-            prompt = "Die Schrittweite ist bei dieser Abfindungshöhe zu klein."
-            reply = MsgBox(prompt, MsgBoxStyle.OkOnly, "OK")
+            MsgBox("Die Schrittweite ist bei dieser Abfindungshöhe zu klein.", MsgBoxStyle.OkOnly, "OK")
             ' The smallest bracket that holds the amount wins, e.g. 250000 selects index 1. Above
             ' 10000000 no branch matches and combo7 keeps its current step.
             If Abfindung.Value <= 100000 Then
@@ -127,11 +126,8 @@ Partial Public Class Form1
 
     Private Sub ImpressumToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImpressumToolStripMenuItem.Click
         Try
-            Dim strPara As String = My.Application.Info.DirectoryPath
             ' The file is looked up next to the executable, not in the current working directory.
-            strPara = strPara + "\Impressum.chm"
-
-            System.Diagnostics.Process.Start(strPara)
+            System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath + "\Impressum.chm")
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
         End Try
@@ -139,10 +135,7 @@ Partial Public Class Form1
 
     Private Sub NutzungsbestimmungenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NutzungsbestimmungenToolStripMenuItem.Click
         Try
-            Dim strPara As String = My.Application.Info.DirectoryPath
-            strPara = strPara + "\Nutzungsbedingungen.chm"
-
-            System.Diagnostics.Process.Start(strPara)
+            System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath + "\Nutzungsbedingungen.chm")
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
         End Try

@@ -129,7 +129,7 @@ Partial Public Class Form1
                 Rechen_Kern_SoliKist(combo5.Text, combo6.Text, zve.Value)
 
             Else
-                Rechen_Kern(zve.Value + 1 * Abfindung.Value, Progeinkommen.Value, Combo2.SelectedIndex + 1, Val(Abfindungsjahr.Text))
+                Rechen_Kern(zve.Value + Abfindung.Value, Progeinkommen.Value, Combo2.SelectedIndex + 1, Val(Abfindungsjahr.Text))
                 Solizuschlag = Einkommsteuer * 0.055
                 runden(Solizuschlag, 2)
                 fg(3, 15) = ""
@@ -190,11 +190,10 @@ Partial Public Class Form1
             For i = 4 To fg.Rows.Count - 1
 
 
-                Abfindung2 += +Abfindungsschritt
+                Abfindung2 += Abfindungsschritt
                 Abfindung1 = Abfindung.Value - Abfindung2
                 If beenden Then
-                    j = i - 1
-                    fg.Rows.Count = j + 1
+                    fg.Rows.Count = i
                     Exit For
                 End If
 
@@ -262,7 +261,7 @@ Partial Public Class Form1
                         Rechen_Kern_SoliKist(combo5b.Text, combo6b.Text, zveB.Value)
 
                     Else
-                        Rechen_Kern(zveB.Value + 1 * Abfindung.Value, Progeinkommenb.Value, combo2b.SelectedIndex + 1, Val(AbfindungsjahrB.Text))
+                        Rechen_Kern(zveB.Value + Abfindung.Value, Progeinkommenb.Value, combo2b.SelectedIndex + 1, Val(AbfindungsjahrB.Text))
                         Solizuschlag = Einkommsteuer * 0.055
                         runden(Solizuschlag, 2)
                         fg(i, 15) = ""
