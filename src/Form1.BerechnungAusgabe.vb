@@ -23,8 +23,7 @@ Partial Public Class Form1
             ElseIf Abfindung.Value <= 10000000 Then
                 combo7.SelectedIndex = 2
             Else
-                prompt = "Es sind nur Abfindungen bis 10.000.000 € zulässig."                     ' Set prompt.
-                reply = MsgBox(prompt, MsgBoxStyle.OkOnly, "OK")
+                MsgBox("Es sind nur Abfindungen bis 10.000.000 € zulässig.", MsgBoxStyle.OkOnly, "OK")
             End If
             rechnen()
             Me.Cursor = Cursors.Default
@@ -73,10 +72,10 @@ Partial Public Class Form1
     Private Sub Rechen_Kern_SoliKist(ByVal Kistsatz As String, ByVal Kappsatz As String, ByVal Kappeinkommen As Double)
         Try
 
-            hi2 = Mid(Kistsatz, 1, 2)
+            Kirchensteuersatz = Mid(Kistsatz, 1, 2)
             ' The first two characters of the church tax text are read as a percentage. For
             ' example, a rate of 9 on an income tax of 20,000 gives 1,800.
-            Kist = (Einkommsteuer * hi2) / 100
+            Kist = (Einkommsteuer * Kirchensteuersatz) / 100
 
             ' "Kein" means no cap, so Kist stays at the plain rate.
             If Trim(Kappsatz) <> "Kein" Then
@@ -151,7 +150,7 @@ Partial Public Class Form1
     Private Sub HilfeToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         My.Computer.Keyboard.SendKeys("{F1}", True)
     End Sub
-    Private Sub P_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles p.Click
+    Private Sub ToolStripDrucken_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripDrucken.Click
     End Sub
 
     Private Sub TextBox_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Zi.Leave, Progeinkommenb.Leave, zveB.Leave, Progeinkommen.Leave, zve.Leave, Abfindung.Leave
@@ -199,7 +198,7 @@ Partial Public Class Form1
         druckformatierung()
         drucken_Tabelle()
     End Sub
-    Private Sub p_ButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles p.ButtonClick
+    Private Sub ToolStripDrucken_ButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripDrucken.ButtonClick
 
         druckformatierung()
         drucken_Kurzergebnis()
@@ -312,12 +311,11 @@ Partial Public Class Form1
     Private Sub pdf_Kurz_Export()
         Try
             pdf_formatierung()
-            Dim Seite As Integer = 1
             TTs.BackColor = Color.Empty
             fgK.Select(0, 0, 0, 0)
             Me.Cursor = Cursors.WaitCursor 'Change Mouse Cursor to Wait
             ' Seitenumbruch einbauen alle xx Zeilen soll auf neue PDF-Seite gedruckt werden (Anzahl Zeilen festlegen)
-            Dim Zeile, Spalte, Zeilenzahl, Spaltenzahl As Integer
+            Dim Zeile, Spalte, Spaltenzahl As Integer
             Dim WechselZeile As Integer = 40 'Zeilen nach denen ein neues Blatt kommen soll
             Spaltenzahl = fgK.Cols.Count
             For Zeile = fgK.Rows.Fixed To fgK.Rows.Count - 1
@@ -341,12 +339,11 @@ Partial Public Class Form1
     Private Sub PdF_tabelle_Export()
         Try
             pdf_formatierung()
-            Dim Seite As Integer = 1
             TTs.BackColor = Color.Empty
             fg.Select(0, 0, 0, 0)
             Me.Cursor = Cursors.WaitCursor 'Change Mouse Cursor to Wait
             ' Seitenumbruch einbauen alle xx Zeilen soll auf neue PDF-Seite gedruckt werden (Anzahl Zeilen festlegen)
-            Dim Zeile, Spalte, Zeilenzahl, Spaltenzahl As Integer
+            Dim Zeile, Spalte, Spaltenzahl As Integer
             Dim WechselZeile As Integer = 40 'Zeilen nach denen ein neues Blatt kommen soll
             Spaltenzahl = fg.Cols.Count
             For Zeile = fg.Rows.Fixed To fg.Rows.Count - 1
@@ -406,7 +403,7 @@ Partial Public Class Form1
             ' them together.
             GroupBox2.Visible = True
             GroupBox5.Visible = True
-            p.Enabled = True
+            ToolStripDrucken.Enabled = True
             Export.Enabled = True
             ToolStripExcel.Enabled = True
             DruckenToolStripMenuItem.Enabled = True
@@ -419,7 +416,7 @@ Partial Public Class Form1
         Try
             GroupBox2.Visible = False
             GroupBox5.Visible = False
-            p.Enabled = False
+            ToolStripDrucken.Enabled = False
             Export.Enabled = False
             ToolStripExcel.Enabled = False
             DruckenToolStripMenuItem.Enabled = False

@@ -22,7 +22,7 @@ Partial Class Form1
         Me.ToolStripButtonNeu = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripButtonSpeichern = New System.Windows.Forms.ToolStripButton()
         Me.Berechnen = New System.Windows.Forms.ToolStripButton()
-        Me.p = New System.Windows.Forms.ToolStripSplitButton()
+        Me.ToolStripDrucken = New System.Windows.Forms.ToolStripSplitButton()
         Me.KurzergebnisToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.AbfindungstabelleToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripExcel = New System.Windows.Forms.ToolStripSplitButton()
@@ -36,8 +36,8 @@ Partial Class Form1
         Me.NeuToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ÖffnenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.SpeichernToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SpeichernUnterToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.SpeichernUnterToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
         Me.DruckenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.KurzergebnisToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
@@ -254,7 +254,7 @@ Partial Class Form1
         Me.ToolStrip1.BackgroundImage = CType(resources.GetObject("ToolStrip1.BackgroundImage"), System.Drawing.Image)
         Me.ToolStrip1.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
         Me.ToolStrip1.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
-        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButtonNeu, Me.ToolStripButtonSpeichern, Me.Berechnen, Me.p, Me.ToolStripExcel, Me.Export})
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButtonNeu, Me.ToolStripButtonSpeichern, Me.Berechnen, Me.ToolStripDrucken, Me.ToolStripExcel, Me.Export})
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 24)
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Size = New System.Drawing.Size(970, 27)
@@ -298,16 +298,16 @@ Partial Class Form1
         '
         'p
         '
-        Me.p.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
-        Me.p.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-        Me.p.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.KurzergebnisToolStripMenuItem1, Me.AbfindungstabelleToolStripMenuItem2})
-        Me.p.Image = CType(resources.GetObject("p.Image"), System.Drawing.Image)
-        Me.p.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.p.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.p.Margin = New System.Windows.Forms.Padding(10, 1, 0, 2)
-        Me.p.Name = "p"
-        Me.p.Size = New System.Drawing.Size(82, 24)
-        Me.p.Text = "Drucken"
+        Me.ToolStripDrucken.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.ToolStripDrucken.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.ToolStripDrucken.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.KurzergebnisToolStripMenuItem1, Me.AbfindungstabelleToolStripMenuItem2})
+        Me.ToolStripDrucken.Image = CType(resources.GetObject("ToolStripDrucken.Image"), System.Drawing.Image)
+        Me.ToolStripDrucken.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.ToolStripDrucken.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.ToolStripDrucken.Margin = New System.Windows.Forms.Padding(10, 1, 0, 2)
+        Me.ToolStripDrucken.Name = "ToolStripDrucken"
+        Me.ToolStripDrucken.Size = New System.Drawing.Size(82, 24)
+        Me.ToolStripDrucken.Text = "Drucken"
         '
         'KurzergebnisToolStripMenuItem1
         '
@@ -382,7 +382,7 @@ Partial Class Form1
         '
         'ToolStripMenuItem1
         '
-        Me.ToolStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NeuToolStripMenuItem, Me.ÖffnenToolStripMenuItem, Me.ToolStripSeparator1, Me.SpeichernUnterToolStripMenuItem, Me.SpeichernUnterToolStripMenuItem1, Me.ToolStripSeparator2, Me.DruckenToolStripMenuItem, Me.BeendenToolStripMenuItem})
+        Me.ToolStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NeuToolStripMenuItem, Me.ÖffnenToolStripMenuItem, Me.ToolStripSeparator1, Me.SpeichernToolStripMenuItem, Me.SpeichernUnterToolStripMenuItem, Me.ToolStripSeparator2, Me.DruckenToolStripMenuItem, Me.BeendenToolStripMenuItem})
         Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
         Me.ToolStripMenuItem1.Size = New System.Drawing.Size(44, 20)
         Me.ToolStripMenuItem1.Text = "Datei"
@@ -406,21 +406,21 @@ Partial Class Form1
         Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
         Me.ToolStripSeparator1.Size = New System.Drawing.Size(229, 6)
         '
+        'SpeichernToolStripMenuItem
+        '
+        Me.SpeichernToolStripMenuItem.Name = "SpeichernToolStripMenuItem"
+        Me.SpeichernToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.S), System.Windows.Forms.Keys)
+        Me.SpeichernToolStripMenuItem.Size = New System.Drawing.Size(232, 22)
+        Me.SpeichernToolStripMenuItem.Text = "Speichern"
+        '
         'SpeichernUnterToolStripMenuItem
         '
         Me.SpeichernUnterToolStripMenuItem.Name = "SpeichernUnterToolStripMenuItem"
-        Me.SpeichernUnterToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.S), System.Windows.Forms.Keys)
-        Me.SpeichernUnterToolStripMenuItem.Size = New System.Drawing.Size(232, 22)
-        Me.SpeichernUnterToolStripMenuItem.Text = "Speichern"
-        '
-        'SpeichernUnterToolStripMenuItem1
-        '
-        Me.SpeichernUnterToolStripMenuItem1.Name = "SpeichernUnterToolStripMenuItem1"
-        Me.SpeichernUnterToolStripMenuItem1.ShortcutKeyDisplayString = "Strg+S+Shift"
-        Me.SpeichernUnterToolStripMenuItem1.ShortcutKeys = CType(((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Shift) _
+        Me.SpeichernUnterToolStripMenuItem.ShortcutKeyDisplayString = "Strg+S+Shift"
+        Me.SpeichernUnterToolStripMenuItem.ShortcutKeys = CType(((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Shift) _
             Or System.Windows.Forms.Keys.S), System.Windows.Forms.Keys)
-        Me.SpeichernUnterToolStripMenuItem1.Size = New System.Drawing.Size(232, 22)
-        Me.SpeichernUnterToolStripMenuItem1.Text = "Speichern unter"
+        Me.SpeichernUnterToolStripMenuItem.Size = New System.Drawing.Size(232, 22)
+        Me.SpeichernUnterToolStripMenuItem.Text = "Speichern unter"
         '
         'ToolStripSeparator2
         '

@@ -21,10 +21,9 @@ Partial Public Class Form1
          If File.Exists(appdatapath) Then
 
          Else
-            ' File.Exists is false for a folder path, so this branch runs on every start; Create
-            ' leaves an existing folder unchanged.
-            Dim isrc As DirectoryInfo = New DirectoryInfo(appdatapath)
-            isrc.Create()
+            ' File.Exists is false for a folder path, so this branch runs on every start;
+            ' CreateDirectory leaves an existing folder unchanged.
+            Directory.CreateDirectory(appdatapath)
          End If
 
          ' Lets Form1_Keydown see Enter before the focused control does.
@@ -81,17 +80,11 @@ Partial Public Class Form1
          ' is ignored and the existing copy is kept. The icons are loaded from the data folder
          ' below, so these copies must come first.
          Try
-            Dim file, file1 As String
-            file = My.Application.Info.DirectoryPath & "\Prideno2.ico"
-            file1 = appdatapath & "\Prideno2.ico"
-            My.Computer.FileSystem.CopyFile(file, file1)
+            My.Computer.FileSystem.CopyFile(My.Application.Info.DirectoryPath & "\Prideno2.ico", appdatapath & "\Prideno2.ico")
          Catch
          End Try
          Try
-            Dim file, file1 As String
-            file = My.Application.Info.DirectoryPath & "\ALLEVIO.ico"
-            file1 = appdatapath & "\ALLEVIO.ico"
-            My.Computer.FileSystem.CopyFile(file, file1)
+            My.Computer.FileSystem.CopyFile(My.Application.Info.DirectoryPath & "\ALLEVIO.ico", appdatapath & "\ALLEVIO.ico")
          Catch
          End Try
 
@@ -109,7 +102,7 @@ Partial Public Class Form1
             Me.Icon = icon1
             ÜbSchrift.Icon = icon1
 
-            PBox.Visible() = False
+            PBox.Visible = False
             UpdateToolStripMenuItem.Visible = False
             ImpressumToolStripMenuItem.Visible = False
             NutzungsbestimmungenToolStripMenuItem.Visible = False
@@ -224,12 +217,12 @@ Partial Public Class Form1
       öffnen()
    End Sub
 
-   Private Sub SpeichernUnterToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SpeichernUnterToolStripMenuItem.Click
+   Private Sub SpeichernToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SpeichernToolStripMenuItem.Click
       ' Moves the focus off the input field before saving.
       EG.Focus()
       speichern()
    End Sub
-   Private Sub SpeichernUnterToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles SpeichernUnterToolStripMenuItem1.Click
+   Private Sub SpeichernUnterToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SpeichernUnterToolStripMenuItem.Click
       EG.Focus()
       speichernunter()
    End Sub

@@ -25,8 +25,8 @@ Partial Public Class Form1
     Friend WithEvents NeuToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ÖffnenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SpeichernUnterToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents SpeichernUnterToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents DruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents BeendenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -95,7 +95,7 @@ Partial Public Class Form1
     Friend WithEvents ToolStripExcel As System.Windows.Forms.ToolStripSplitButton
     Friend WithEvents KurzeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AbfindungstabelleToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents p As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents ToolStripDrucken As System.Windows.Forms.ToolStripSplitButton
     Friend WithEvents KurzergebnisToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AbfindungstabelleToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents KurzergebnisToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
@@ -133,17 +133,14 @@ Partial Public Class Form1
     Private tk As ComboBox
     Private tb As TextBox
     Private abbruch As Boolean = False
-    ''' <summary>
-    ''' Both j and q1 are Integer, because the single As applies to the whole list.
-    ''' </summary>
-    Private j, q1 As Integer
+    Private q1 As Integer
     ''' <summary>
     ''' Within one Dim list, each name without its own As takes the type of the next As clause. So
     ''' everything up to Maximum_Zufluss is Double, Abfindungsschritt is Integer, and
     ''' SteuerA_vor_Abfindung, SteuerB_vor_Abfindung and ESt_a are Double. Moving a name across an
     ''' As clause silently changes its type.
     ''' </summary>
-    Private Kist, hi2, Kappkist, Steuersumme, Abfindung1, Abfindung2, Ko1, Ko2, B1, B2, _
+    Private Kist, Kirchensteuersatz, Kappkist, Steuersumme, Abfindung1, Abfindung2, Ko1, Ko2, B1, B2, _
     iterawert, SteuersummeA, SteuersummeB, Steuersumme_Gesamt, minimum_Steuern, Minimum_Barwert, Maximum_Zufluss As Double, _
     Abfindungsschritt As Integer, SteuerA_vor_Abfindung, SteuerB_vor_Abfindung, _
     ESt_a As Double
@@ -163,8 +160,6 @@ Partial Public Class Form1
     Private max_Zuflusszeile As Integer
     Private ZuflussA_bisher As Double
     Private ZuflussB_bisher As Double
-    Private prompt As String
-    Private reply As Object
 
     Private beenden As Boolean = False
     ''' <summary>

@@ -20,7 +20,7 @@ Public Class AusgabeTests
         Beispiel()
         Berechnen()
         Using d As New Dialoge(Dialoge.Überschrift("Mandant Müller"), Dialoge.Schließen)
-            f.p.PerformButtonClick()
+            f.ToolStripDrucken.PerformButtonClick()
             Assert.True(d.Alle_beantwortet)
             Assert.Contains(d.Gesehen, Function(s) s.StartsWith(toolname & Programmname))
         End Using

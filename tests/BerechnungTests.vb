@@ -24,7 +24,7 @@ Public Class BerechnungTests
         Assert.Equal("0", f.Abfindung.Text)
         Assert.False(f.GroupBox2.Visible)
         Assert.False(f.GroupBox5.Visible)
-        Assert.False(f.p.Enabled)
+        Assert.False(f.ToolStripDrucken.Enabled)
     End Sub
 
     <Fact>
@@ -77,7 +77,7 @@ Public Class BerechnungTests
         Assert.Equal("2015", f.fgK(6, 2))
         Assert.True(f.Hinweis.Visible)
         Assert.StartsWith("Hinweis: Nur die Steuern", f.Hinweis.Text)
-        Assert.True(f.GroupBox2.Visible And f.GroupBox5.Visible And f.p.Enabled And f.Export.Enabled And f.ToolStripExcel.Enabled And f.DruckenToolStripMenuItem.Enabled)
+        Assert.True(f.GroupBox2.Visible And f.GroupBox5.Visible And f.ToolStripDrucken.Enabled And f.Export.Enabled And f.ToolStripExcel.Enabled And f.DruckenToolStripMenuItem.Enabled)
     End Sub
 
     <Fact>

@@ -26,14 +26,14 @@ Public Class DateiTests
         ' Mit Dateinamen wird ohne Dialog überschrieben.
         f.Zi.Text = "4"
         Using d As New Dialoge()
-            f.SpeichernUnterToolStripMenuItem.PerformClick()
+            f.SpeichernToolStripMenuItem.PerformClick()
             Assert.Empty(d.Gesehen)
         End Using
         Assert.StartsWith(",,4,", File.ReadAllLines(datei)(13))
         ' Speichern unter fragt immer.
         Dim zweite = Path.Combine(Ordner, "b.AFR")
         Using d As New Dialoge(Dialoge.Datei(zweite))
-            f.SpeichernUnterToolStripMenuItem1.PerformClick()
+            f.SpeichernUnterToolStripMenuItem.PerformClick()
         End Using
         Assert.True(File.Exists(zweite))
     End Sub
@@ -49,7 +49,7 @@ Public Class DateiTests
         Berechnen()
         Dim datei = Path.Combine(Ordner, "a.AFR")
         Using d As New Dialoge(Dialoge.Datei(datei))
-            f.SpeichernUnterToolStripMenuItem1.PerformClick()
+            f.SpeichernUnterToolStripMenuItem.PerformClick()
         End Using
         Using d As New Dialoge(Dialoge.Knopf("No"))
             f.ToolStripButtonNeu.PerformClick()
@@ -123,7 +123,7 @@ Public Class DateiTests
         Dim weg = Path.Combine(Ordner, "weg")
         Directory.CreateDirectory(weg)
         Using d As New Dialoge(Dialoge.Datei(Path.Combine(weg, "w.AFR")))
-            f.SpeichernUnterToolStripMenuItem1.PerformClick()
+            f.SpeichernUnterToolStripMenuItem.PerformClick()
         End Using
         Directory.Delete(weg, True)
         Using d As New Dialoge(Dialoge.Knopf("Yes"), Dialoge.Knopf("OK"))

@@ -27,7 +27,7 @@ Public Class EingabeTests
         Dialoge.Warten(Function() f.ActiveControl Is f.combo1)
         Assert.Same(f.combo1, f.ActiveControl)
         Assert.False(f.GroupBox2.Visible)
-        Assert.False(f.p.Enabled)
+        Assert.False(f.ToolStripDrucken.Enabled)
     End Sub
 
     <Fact>
